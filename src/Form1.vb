@@ -7,9 +7,9 @@ Public Class Form1
         TextBox2.Text = "M5Launcher.bat"
 
         ' Relative path, resolved against the current working directory.
-        If File.Exists(".\M5Config.txt") Then
+        If File.Exists(".\M5config.txt") Then
             'read
-            Dim contents As String = File.ReadAllText(".\M5Config.txt")
+            Dim contents As String = File.ReadAllText(".\M5config.txt")
             TextBox1.Text = contents
             ' WriteLine in Button4 adds a line break, which must be stripped before the text is
             ' used as a folder path.
@@ -66,7 +66,8 @@ Public Class Form1
         End If
 
         Dim contents As String = File.ReadAllText(TextBox1.Text & "\M5config.txt")
-
+        TextBox1.Text = contents.Replace(vbCr, "").Replace(vbLf, "")
+        Button2_Click(sender, e)
     End Sub
 
     Private Sub Update_Textbox3()
