@@ -36,6 +36,10 @@ Public Class Form1
 
 
         Dim newpath As String = ""
+        ' A missing or empty folder leaves the lists empty.
+        If Not Directory.Exists(TextBox1.Text) Then
+            Exit Sub
+        End If
         Dim directorylist As DirectoryInfo = New DirectoryInfo(TextBox1.Text)
 
         'find pk3
@@ -62,6 +66,9 @@ Public Class Form1
 
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
         If TextBox1.Text = "" Then
+            Exit Sub
+        End If
+        If Not File.Exists(TextBox1.Text & "\M5config.txt") Then
             Exit Sub
         End If
 

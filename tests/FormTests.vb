@@ -95,6 +95,10 @@ Public Class FormTests
         Assert.Equal("a.pk3", Items(form.CheckedListBox1))
         Assert.Equal("b.zip", Items(form.CheckedListBox2))
         Assert.Equal("c.wad", Items(form.CheckedListBox3))
+
+        form.TextBox1.Text = Path.Combine(work, "missing")
+        form.Button2.PerformClick()
+        Assert.Equal("", Items(form.CheckedListBox1))
     End Sub
 
     <Fact>
@@ -113,6 +117,10 @@ Public Class FormTests
         form.Show()
         form.Button7.PerformClick()
         Assert.Equal("", form.TextBox1.Text)
+
+        form.TextBox1.Text = work
+        form.Button7.PerformClick()
+        Assert.Equal(work, form.TextBox1.Text)
 
         form.TextBox1.Text = saved
         form.Button7.PerformClick()
