@@ -35,7 +35,6 @@ Public Class Form1
         CheckedListBox3.Items.Clear()
 
 
-        Dim newpath As String = ""
         ' A missing or empty folder leaves the lists empty.
         If Not Directory.Exists(TextBox1.Text) Then
             Exit Sub
@@ -82,7 +81,6 @@ Public Class Form1
         TextBox3.Text = """" & TextBox1.Text & "\gzdoom.exe"""
 
         For i As Integer = 0 To CheckedListBox1.Items.Count - 1
-            Dim str As Object = CheckedListBox1.Items(i)
             'selected?
             If CheckedListBox1.GetItemChecked(i) Then
                 ' Only the bare file name is passed. Files come out in list order, pk3 first, then
@@ -92,7 +90,6 @@ Public Class Form1
         Next
 
         For i As Integer = 0 To CheckedListBox2.Items.Count - 1
-            Dim str As Object = CheckedListBox2.Items(i)
             'selected?
             If CheckedListBox2.GetItemChecked(i) Then
                 TextBox3.Text = TextBox3.Text + " -file """ & CheckedListBox2.Items(i).ToString() & """"
@@ -100,7 +97,6 @@ Public Class Form1
         Next
 
         For i As Integer = 0 To CheckedListBox3.Items.Count - 1
-            Dim str As Object = CheckedListBox3.Items(i)
             'selected?
             If CheckedListBox3.GetItemChecked(i) Then
                 TextBox3.Text = TextBox3.Text + " -file """ & CheckedListBox3.Items(i).ToString() & """"
