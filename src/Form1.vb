@@ -135,6 +135,6 @@ Public Class Form1
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         Update_Textbox3()
         ' Runs the rebuilt command directly, not the saved batch file.
-        Shell(textbox3.text, AppWinStyle.NormalFocus)
+        Shell(TextBox3.Text, AppWinStyle.NormalFocus)
     End Sub
 End Class
